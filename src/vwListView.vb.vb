@@ -1,0 +1,6 @@
+''' <summary>
+''' Has no members of its own. The designer part only sets Dpi scaling.
+''' </summary>
+Public Class vwListView
+
+End Class
