@@ -30,6 +30,11 @@ Public Class frmConnectionError
         End Set
     End Property
 
+    ''' <summary>
+    ''' Whether the error detail shows; its link toggles it.
+    ''' </summary>
+    Private ShowErrorDetail As Boolean = False
+
 #End Region
 
 
