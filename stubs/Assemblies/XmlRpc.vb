@@ -132,7 +132,8 @@ Namespace CookComputing.XmlRpc
                         Next
                         Return members
                     End If
-                    Dim result = Activator.CreateInstance(target)
+                    ' Typed ValueType so that Visual Basic sets the fields of this box, not of a copy.
+                    Dim result As ValueType = Activator.CreateInstance(target)
                     For Each member As XmlNode In node.SelectNodes("member")
                         Dim field = target.GetField(member.SelectSingleNode("name").InnerText)
                         If field IsNot Nothing Then field.SetValue(result, Deserialize(member.SelectSingleNode("value"), field.FieldType))

@@ -53,7 +53,7 @@ Public Class MetaweblogServer
             Catch ex As Exception
                 Return
             End Try
-            Dim answer As String
+            Dim reply As String
             Try
                 Dim doc As New XmlDocument
                 doc.Load(context.Request.InputStream)
@@ -62,13 +62,13 @@ Public Class MetaweblogServer
                     args.Add(Parse(node))
                 Next
                 SyncLock posts
-                    answer = "<params><param>" & Write(Answer(doc.SelectSingleNode("/methodCall/methodName").InnerText.Trim(), args)) & "</param></params>"
+                    reply = "<params><param>" & Write(Answer(doc.SelectSingleNode("/methodCall/methodName").InnerText.Trim(), args)) & "</param></params>"
                 End SyncLock
             Catch ex As Exception
                 Dim fault As New Dictionary(Of String, Object) From {{"faultCode", 1}, {"faultString", ex.Message}}
-                answer = "<fault>" & Write(fault) & "</fault>"
+                reply = "<fault>" & Write(fault) & "</fault>"
             End Try
-            Dim bytes = Encoding.UTF8.GetBytes("<?xml version=""1.0""?><methodResponse>" & answer & "</methodResponse>")
+            Dim bytes = Encoding.UTF8.GetBytes("<?xml version=""1.0""?><methodResponse>" & reply & "</methodResponse>")
             context.Response.ContentType = "text/xml"
             context.Response.OutputStream.Write(bytes, 0, bytes.Length)
             context.Response.Close()
@@ -132,7 +132,7 @@ Public Class MetaweblogServer
         If TypeOf value Is Dictionary(Of String, Object) Then
             Return "<value><struct>" & String.Concat(CType(value, Dictionary(Of String, Object)).Select(Function(m) "<member><name>" & m.Key & "</name>" & Write(m.Value) & "</member>")) & "</struct></value>"
         End If
-        Return "<value><string>" & Security.SecurityElement.Escape(CStr(value)) & "</string></value>"
+        Return "<value><string>" & Global.System.Security.SecurityElement.Escape(CStr(value)) & "</string></value>"
     End Function
 End Class
 

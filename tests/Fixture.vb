@@ -1,0 +1,51 @@
+Imports System.IO
+Imports System.Net
+Imports System.Net.Sockets
+Imports VivoWriter.Components
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Each test starts on a fresh Data.sdf and a blog server stand-in on a free loopback port.
+''' </summary>
+Public MustInherit Class Fixture
+    Implements IDisposable
+
+    Protected ReadOnly Server As BlogServer.MetaweblogServer
+    Private ReadOnly forms As New List(Of Form)
+
+    Protected Sub New()
+        File.Delete(Path.Combine(Path.GetDirectoryName(GetType(frmMain).Assembly.Location), "Data.sdf"))
+        Dim probe As New TcpListener(IPAddress.Loopback, 0)
+        probe.Start()
+        Dim port = CType(probe.LocalEndpoint, IPEndPoint).Port
+        probe.Stop()
+        Server = New BlogServer.MetaweblogServer(port, "7", "Test Blog", "jdoe", "secret", {"News (ID:12)", "Tech"})
+        Server.Start()
+        WorkOffLine = False
+    End Sub
+
+    ''' <summary>
+    ''' Stores an account for the stand-in and opens it, as frmMain.ShowBlog does.
+    ''' </summary>
+    Protected Function OpenAccount(Optional ByVal password As String = "secret") As Integer
+        Dim id = New UserBlog().Insert("7", "Test Blog", Server.Url, "jdoe", password, "0", "1")
+        Assert.True(ConnectToBlog(id))
+        Return id
+    End Function
+
+    Protected Function Shown(Of T As {Form, New})(Optional ByVal form As T = Nothing) As T
+        If form Is Nothing Then form = New T
+        forms.Add(form)
+        form.Show()
+        Application.DoEvents()
+        Return form
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each form In forms
+            form.Dispose()
+        Next
+        Server.Stop()
+    End Sub
+End Class
