@@ -402,17 +402,17 @@ Public Class vwImageButton : Inherits Control
 End Class 'vwImageButton
 
 ''' <summary>
-''' Both paint overrides are empty, so this control draws neither its text nor its background.
+''' Both paint overrides hand on to LinkLabel, which draws the text and its background.
 ''' </summary>
 Public Class vwLinkLabel : Inherits LinkLabel
 
     Protected Overrides Sub OnPaint(ByVal e As System.Windows.Forms.PaintEventArgs)
-
+        MyBase.OnPaint(e)
     End Sub
 
 
     Protected Overrides Sub OnPaintBackground(ByVal e As System.Windows.Forms.PaintEventArgs)
-
+        MyBase.OnPaintBackground(e)
     End Sub
 
 End Class

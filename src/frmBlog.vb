@@ -78,7 +78,7 @@ Public Class frmBlog
     End Sub
 
     Private Sub contextMenuItemOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles contextMenuItemOpen.Click
-        If vwBlogPost.SelectedItem IsNot Nothing Then OpenPostForm(vwBlogPost.SelectedItem.Tag)
+        If vwBlogPost.SelectedItem IsNot Nothing Then OpenPostForm(vwBlogPost.SelectedItemValue)
     End Sub
 
 
@@ -87,7 +87,7 @@ Public Class frmBlog
         Else
             If vwBlogPost.SelectedItem Is Nothing Then OpenPostForm() : Exit Sub
 
-            OpenPostForm(vwBlogPost.SelectedItem.Tag)
+            OpenPostForm(vwBlogPost.SelectedItemValue)
         End If
     End Sub
 

@@ -97,6 +97,8 @@ Public Class frmConnectionError
 
     Private Sub InitializeForm()
         Me.Text = "Vivo Writer"
+        ' The form sees Escape while a button has the focus.
+        Me.KeyPreview = True
         AddHandler DisplayRotationState.Changed, AddressOf ConfigFormView
     End Sub
 

@@ -63,6 +63,8 @@ Public Class frmPost
                     End If
                 End If
             End If
+            txtTitle.Text = postData.Struct.title
+            txtContent.Text = postData.Struct.description
         End If
 
     End Sub
@@ -106,7 +108,7 @@ Public Class frmPost
                 If String.IsNullOrEmpty(postData.Struct.postid) Then
                     postData.Struct.postid = [Global].CurrentProvider.newPost([Global].CurrentData.Struct.blogid, postData, publishPost)
                 Else
-                    postData.Struct.postid = [Global].CurrentProvider.editPost([Global].CurrentData.Struct.blogid, postData, publishPost)
+                    postData.Struct.postid = [Global].CurrentProvider.editPost(postData.Struct.postid, postData, publishPost)
                 End If
                 ' postId is a status flag, not an id. An empty value means the server returned an
                 ' id, and anything else means failure, holding the exception message when one was
@@ -127,7 +129,7 @@ Public Class frmPost
         Dim success As Boolean = True
         If postId = "" Then
             If UniqueId > 0 Then
-
+                postData.Update()
             Else
                 ' The first successful save creates the local row. Keeping its id stops later
                 ' saves from inserting a second copy.
@@ -139,7 +141,7 @@ Public Class frmPost
                     SavePost(True)
                 Case Windows.Forms.DialogResult.OK
                     If UniqueId > 0 Then
-
+                        postData.Update()
                     Else
                         UniqueId = postData.Insert()
                     End If

@@ -45,8 +45,12 @@ Public Class MetaweblogProvider
         _password = password
     End Sub
 
+    ''' <summary>
+    ''' Returns the post id when the server accepts the edit, otherwise an empty string.
+    ''' </summary>
     Public Function editPost(ByVal postId As String, ByVal post As Components.Post, ByVal publish As Boolean) As String Implements IBlogProvider.editPost
-
+        If objMeta.editPost(postId, Username, Password, post.Struct, publish) Then Return postId
+        Return ""
     End Function
 
     Public Function getCategories(ByVal blogid As String) As VivoWriter.Components.Structs.CategoryInfo() Implements IBlogProvider.getCategories
@@ -159,6 +163,11 @@ Public Class MetaweblogProxy
         ' Invoke looks up the .NET method by this name to find its XmlRpcMethod attribute. The
         ' string must match the function name if the function is renamed.
         Return Me.Invoke("newPost", New Object() {blogId, _username, _password, post, publish})
+    End Function
+
+    <XmlRpcMethod("metaWeblog.editPost")> _
+    Public Function editPost(ByVal postId As String, ByVal _username As String, ByVal _password As String, ByVal post As Components.Structs.PostInfo, ByVal publish As Boolean) As Boolean
+        Return CType(Me.Invoke("editPost", New Object() {postId, _username, _password, post, publish}), Boolean)
     End Function
 
     <XmlRpcMethod("metaWeblog.getPost")> _

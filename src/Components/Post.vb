@@ -145,14 +145,29 @@ Public Class Post
         cmd.Parameters.AddWithValue("@IsDraft", If(IsDraft, ""))
         cmd.Parameters.AddWithValue("@PostId", If(PostId, ""))
 
-        ' Returns the number of rows affected.
+        ' Returns the new row's UniqueId.
         RowsAffected = ExecuteNoneQuery(cmd)
 
         Return RowsAffected
     End Function
 
+    ''' <summary>
+    ''' Writes the post's fields to its own row, as Insert() writes them. Returns the rows affected.
+    ''' </summary>
     Public Function Update() As Integer
-
+        Dim cmd As New SqlCeCommand("Update Post Set Title = @Title, Description = @Description, DateCreated = @DateCreated, DateEdited = @DateEdited, " & _
+            "Categories = @Categories, CategoriesText = @CategoriesText, IsDraft = @IsDraft, PostId = @PostId, PubDate = @PubDate Where UniqueId = @UniqueId")
+        cmd.Parameters.AddWithValue("@Title", If(Struct.title, ""))
+        cmd.Parameters.AddWithValue("@Description", If(Struct.description, ""))
+        cmd.Parameters.AddWithValue("@DateCreated", CStr(Struct.dateCreated.ToUniversalTime))
+        cmd.Parameters.AddWithValue("@DateEdited", CStr(DateEdited.ToUniversalTime))
+        cmd.Parameters.AddWithValue("@Categories", StringArrayToString(Struct.categories))
+        cmd.Parameters.AddWithValue("@CategoriesText", If(CategoriesText, ""))
+        cmd.Parameters.AddWithValue("@IsDraft", CStr(IIf(IsDraft, 1, 0)))
+        cmd.Parameters.AddWithValue("@PostId", If(Struct.postid, ""))
+        cmd.Parameters.AddWithValue("@PubDate", IIf(Struct.pubDate = Null.NullDate, DBNull.Value, Struct.pubDate))
+        cmd.Parameters.AddWithValue("@UniqueId", UniqueId)
+        Return ExecuteNoneQuery(cmd)
     End Function
 
     ''' <summary>

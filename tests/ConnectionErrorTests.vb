@@ -1,0 +1,28 @@
+Imports System.Reflection
+
+Public Class ConnectionErrorTests
+    Inherits Fixture
+
+    Private Shared Sub Raise(ByVal control As Control, ByVal method As String, ByVal ParamArray args As Object())
+        GetType(Control).GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(control, args)
+    End Sub
+
+    <Fact>
+    Public Sub DialogShowsTheMessageTogglesTheDetailAndEscapeCancels()
+        Dim dialog As New frmConnectionError
+        dialog.ErrorMessage = "Unable to connect to your blog."
+        dialog.ErrorDetail = "Invalid user name or password."
+        Shown(dialog)
+        Assert.Equal("Unable to connect to your blog.", dialog.lblErrorMessage.Text)
+        Assert.False(dialog.txtError.Visible)
+        Assert.Equal("Show error detail", dialog.lnkDetail.Text)
+        Raise(dialog.lnkDetail, "OnClick", EventArgs.Empty)
+        Assert.True(dialog.txtError.Visible)
+        Assert.Equal("Invalid user name or password.", dialog.txtError.Text)
+        Assert.Equal("Hide error detail", dialog.lnkDetail.Text)
+
+        Dim escape = Message.Create(dialog.cmdOK.Handle, &H100, New IntPtr(Keys.Escape), IntPtr.Zero)
+        Raise(dialog.cmdOK, "WndProc", escape)
+        Assert.Equal(DialogResult.Cancel, dialog.DialogResult)
+    End Sub
+End Class
