@@ -43,7 +43,7 @@ Namespace CookComputing.XmlRpc
             Dim method As MethodInfo = Me.GetType().GetMethod(methodName)
             Dim attr = CType(method.GetCustomAttributes(GetType(XmlRpcMethodAttribute), True)(0), XmlRpcMethodAttribute)
 
-            Dim body As New StringBuilder("<?xml version=""1.0""?><methodCall><methodName>" & SecurityElement(attr.Method) & "</methodName>")
+            Dim body As New StringBuilder("<?xml version=""1.0""?><methodCall><methodName>" & Escape(attr.Method) & "</methodName>")
             If parameters.Length > 0 OrElse UseEmptyParamsTag Then
                 body.Append("<params>")
                 For Each value In parameters
@@ -75,7 +75,7 @@ Namespace CookComputing.XmlRpc
             Return Deserialize(doc.SelectSingleNode("/methodResponse/params/param/value"), method.ReturnType)
         End Function
 
-        Private Shared Function SecurityElement(ByVal text As String) As String
+        Private Shared Function Escape(ByVal text As String) As String
             Return Global.System.Security.SecurityElement.Escape(text)
         End Function
 
@@ -83,7 +83,7 @@ Namespace CookComputing.XmlRpc
             Dim sb As New StringBuilder("<value>")
             Select Case True
                 Case value Is Nothing, TypeOf value Is String
-                    sb.Append("<string>").Append(SecurityElement(CStr(value))).Append("</string>")
+                    sb.Append("<string>").Append(Escape(CStr(value))).Append("</string>")
                 Case TypeOf value Is Integer
                     sb.Append("<int>").Append(value).Append("</int>")
                 Case TypeOf value Is Boolean
