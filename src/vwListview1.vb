@@ -164,7 +164,6 @@ Public Class vwListview1
         Dim pen As Pen = New Pen(SystemColors.GrayText)
         e.Graphics.DrawLine(pen, 0, y, rect.Width, y)
 
-
         bitmap.Dispose()
         g = Nothing
 
