@@ -50,12 +50,16 @@ Public Class frmBlog
             ' so this repeats until the user cancels or a post exists.
             OpenPostForm()
         End If
+        ConfigView()
     End Sub
 
     Private Sub ConfigView()
         Dim selItem = Me.vwBlogPost.SelectedItem
 
         Me.menuItemPublish.Enabled = selItem IsNot Nothing
+        ' The Delete branch of the default action does nothing, so the key is offered only for New
+        ' and Open.
+        Me.menuItemDefaultAction.Enabled = Me.vwBlogPost.SelectedIndices.Count <= 1
         
         ' With several rows selected the default action reads Delete.
         If Me.vwBlogPost.SelectedIndices.Count > 1 Then

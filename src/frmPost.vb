@@ -139,7 +139,7 @@ Public Class frmPost
             Select Case [Global].HandleConnectionError(error_, "Error saving data to server, Post will be save as draft locally.")
                 Case Windows.Forms.DialogResult.Retry
                     SavePost(True)
-                Case Windows.Forms.DialogResult.OK
+                Case Windows.Forms.DialogResult.OK, Windows.Forms.DialogResult.Ignore
                     If UniqueId > 0 Then
                         postData.Update()
                     Else

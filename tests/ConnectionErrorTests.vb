@@ -1,11 +1,5 @@
-Imports System.Reflection
-
 Public Class ConnectionErrorTests
     Inherits Fixture
-
-    Private Shared Sub Raise(ByVal control As Control, ByVal method As String, ByVal ParamArray args As Object())
-        GetType(Control).GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(control, args)
-    End Sub
 
     <Fact>
     Public Sub DialogShowsTheMessageTogglesTheDetailAndEscapeCancels()

@@ -42,6 +42,10 @@ Public MustInherit Class Fixture
         Return form
     End Function
 
+    Protected Shared Sub Raise(ByVal control As Control, ByVal method As String, ByVal ParamArray args As Object())
+        GetType(Control).GetMethod(method, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(control, args)
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         For Each form In forms
             form.Dispose()

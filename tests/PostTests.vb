@@ -4,7 +4,8 @@ Public Class PostTests
     Inherits Fixture
 
     Private Function StoreLocal(ByVal blogId As Integer, ByVal title As String, ByVal isDraft As Boolean, Optional ByVal postId As String = "") As Integer
-        Dim post As New Post(0, postId, title, title & " text", Now, New String() {}, 0, 0)
+        Dim post As New Post(0, title, title & " text", Now, New String() {})
+        post.Struct.postid = postId
         post.BlogId = blogId
         post.IsDraft = isDraft
         post.CategoriesText = ""
@@ -41,6 +42,12 @@ Public Class PostTests
         Assert.Equal("Draft text", items(1).SubItems(1).Text)
         Assert.Equal(VivoWriter.Controls.vwListViewItemIcon.Post, items(0).Tag)
         Assert.Equal(VivoWriter.Controls.vwListViewItemIcon.Post_Draft, items(1).Tag)
+        Assert.True(blog.menuItemDefaultAction.Enabled)
+        Assert.Equal("&New", blog.menuItemDefaultAction.Text)
+        items(1).Selected = True
+        Assert.Equal("&Open", blog.menuItemDefaultAction.Text)
+        items(0).Selected = True
+        Assert.False(blog.menuItemDefaultAction.Enabled)
     End Sub
 
     <Fact>
@@ -73,6 +80,34 @@ Public Class PostTests
         Assert.Single(Server.Stored)
         Assert.Equal("Second words", Server.Stored("1")("description"))
         Assert.Equal("Edited", Stored(uniqueId).Struct.title)
+    End Sub
+
+    <Fact>
+    Public Sub EditingAServerPostWithoutCategoriesPublishesIt()
+        Dim blogId = OpenAccount()
+        Server.Stored("1") = New Dictionary(Of String, Object) From {{"postid", "1"}, {"title", "From the site"}, {"description", "Site words"}}
+        Dim uniqueId = StoreLocal(blogId, "Local copy", False, "1")
+        Publish(uniqueId, "Edited", "Second words")
+        Assert.Equal("Second words", Server.Stored("1")("description"))
+        Assert.Equal("Edited", Stored(uniqueId).Struct.title)
+    End Sub
+
+    <Fact>
+    Public Sub WorkOfflineOnASaveErrorKeepsADraft()
+        OpenAccount("wrong")
+        ' The error dialog is modal: a timer in its message loop answers Work Offline.
+        Dim answer As New Timer With {.Interval = 50}
+        AddHandler answer.Tick, Sub()
+                                    Dim dialog = Application.OpenForms.OfType(Of frmConnectionError)().FirstOrDefault()
+                                    If dialog Is Nothing Then Return
+                                    answer.Stop()
+                                    Raise(dialog.lnkWorkOffline, "OnClick", EventArgs.Empty)
+                                End Sub
+        answer.Start()
+        Dim post = Stored(Publish(0, "Offline", "Kept words").UniqueId)
+        answer.Dispose()
+        Assert.True(CBool(post.IsDraft))
+        Assert.Equal("Kept words", post.Struct.description)
     End Sub
 
     <Fact>

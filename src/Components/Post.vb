@@ -161,7 +161,7 @@ Public Class Post
         cmd.Parameters.AddWithValue("@Description", If(Struct.description, ""))
         cmd.Parameters.AddWithValue("@DateCreated", CStr(Struct.dateCreated.ToUniversalTime))
         cmd.Parameters.AddWithValue("@DateEdited", CStr(DateEdited.ToUniversalTime))
-        cmd.Parameters.AddWithValue("@Categories", StringArrayToString(Struct.categories))
+        cmd.Parameters.AddWithValue("@Categories", StringArrayToString(If(Struct.categories, New String() {})))
         cmd.Parameters.AddWithValue("@CategoriesText", If(CategoriesText, ""))
         cmd.Parameters.AddWithValue("@IsDraft", CStr(IIf(IsDraft, 1, 0)))
         cmd.Parameters.AddWithValue("@PostId", If(Struct.postid, ""))
