@@ -95,13 +95,15 @@ Public Class PostTests
     <Fact>
     Public Sub WorkOfflineOnASaveErrorKeepsADraft()
         OpenAccount("wrong")
-        ' The error dialog is modal: a timer in its message loop answers Work Offline.
+        ' The error dialog is modal: a timer in its message loop answers Work Offline, and closes a
+        ' dialog that is still open after that, so the test fails instead of blocking.
+        Dim answered As Boolean = False
         Dim answer As New Timer With {.Interval = 50}
         AddHandler answer.Tick, Sub()
                                     Dim dialog = Application.OpenForms.OfType(Of frmConnectionError)().FirstOrDefault()
                                     If dialog Is Nothing Then Return
-                                    answer.Stop()
-                                    Raise(dialog.lnkWorkOffline, "OnClick", EventArgs.Empty)
+                                    If answered Then dialog.Close() Else Raise(dialog.lnkWorkOffline, "OnClick", EventArgs.Empty)
+                                    answered = True
                                 End Sub
         answer.Start()
         Dim post = Stored(Publish(0, "Offline", "Kept words").UniqueId)
