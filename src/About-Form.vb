@@ -42,7 +42,7 @@ Partial Public Class vwHeaderPane
     ''' </summary>
     Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
         If ShowDivider Then
-            e.Graphics.DrawLine(New Pen(Color.Black), 0, Me.ClientSize.Height - 1, Me.ClientSize.Width, Me.ClientSize.Height - 1)
+            e.Graphics.DrawLine(Pens.Black, 0, Me.ClientSize.Height - 1, Me.ClientSize.Width, Me.ClientSize.Height - 1)
         End If
     End Sub
     ''' <summary>
@@ -107,7 +107,7 @@ Partial Public Class vwHeaderPane
     Private Sub vwTitle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles vwTitle.Click
         ' A ContextMenu must be assigned before the title is clicked, because Show is called on it
         ' directly.
-        Dim ptPoint As New Point(Me.vwTitle.Left, Me.Top + Me.Height - 1)
+        Dim ptPoint As New Point(Me.vwTitle.Left, Me.Height - 1)
         Me.ContextMenu.Show(Me, ptPoint)
     End Sub
 
@@ -167,8 +167,9 @@ Public Class vwHeaderTitle : Inherits Control
 
     Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
 
-        ' The bitmap is sized on the first paint and reused on every later paint.
-        If m_BmpOffscreen Is Nothing Then
+        ' The bitmap is sized on the first paint and made anew when the control's size changes.
+        If m_BmpOffscreen Is Nothing OrElse m_BmpOffscreen.Size <> ClientSize Then
+            If m_BmpOffscreen IsNot Nothing Then m_BmpOffscreen.Dispose()
             m_BmpOffscreen = New Bitmap(ClientSize.Width, ClientSize.Height)
         End If
 
@@ -198,16 +199,18 @@ Public Class vwHeaderTitle : Inherits Control
         g.DrawString(Text, Font, New SolidBrush(ForeColor), New Rectangle(ClientRectangle.X, ClientRectangle.Y, ClientRectangle.Width, ClientRectangle.Height), sFormat)
 
         'MS extend button (arrow)
-        Dim dnImage As Bitmap = New Bitmap(Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream("VivoWriter.dnicon.png"))
+        Dim dnStream As IO.Stream = Reflection.Assembly.GetExecutingAssembly.GetManifestResourceStream("VivoWriter.dnicon.png")
+        Dim dnImage As Bitmap = New Bitmap(dnStream)
         Dim CAttr As New Imaging.ImageAttributes
         ' The arrow image's bottom-left pixel colour is keyed out as transparent, so that colour
         ' disappears wherever it occurs in the image.
         CAttr.SetColorKey(dnImage.GetPixel(0, dnImage.Height - 1), dnImage.GetPixel(0, dnImage.Height - 1))
 
-        ' The position adds the control's Left and Top in its parent. Left 0, shiftleft 88, Top 7
-        ' and a 10 px arrow give (88, 12).
-        Dim imageDest As New Rectangle(Left + shiftleft, Top + dnImage.Height / 2, dnImage.Width, dnImage.Height)
+        ' The position is in the control's own bitmap. Shiftleft 88 and a 10 px arrow give (88, 5).
+        Dim imageDest As New Rectangle(shiftleft, dnImage.Height / 2, dnImage.Width, dnImage.Height)
         g.DrawImage(dnImage, imageDest, 0, 0, dnImage.Width, dnImage.Height, GraphicsUnit.Pixel, CAttr)
+        dnImage.Dispose()
+        dnStream.Dispose()
 
         If m_IsPushed = True Then
             Dim rec As Rectangle = ClientRectangle
@@ -219,6 +222,7 @@ Public Class vwHeaderTitle : Inherits Control
         End If
 
         e.Graphics.DrawImage(m_BmpOffscreen, 0, 0)
+        g.Dispose()
 
         MyBase.OnPaint(e)
 
@@ -300,7 +304,8 @@ Public Class vwImageButton : Inherits Control
 
     Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
 
-        If m_BmpOffscreen Is Nothing Then
+        If m_BmpOffscreen Is Nothing OrElse m_BmpOffscreen.Size <> ClientSize Then
+            If m_BmpOffscreen IsNot Nothing Then m_BmpOffscreen.Dispose()
             m_BmpOffscreen = New Bitmap(ClientSize.Width, ClientSize.Height)
         End If
 
@@ -362,7 +367,11 @@ Public Class vwImageButton : Inherits Control
         sFormat.Alignment = StringAlignment.Near
         sFormat.LineAlignment = StringAlignment.Center
         sFormat.FormatFlags = StringFormatFlags.NoWrap
-        g.DrawString(Text, Font, New SolidBrush(ForeColor), ClientRectangle, sFormat)
+        ' The image is drawn at (tl_x, tl_y) and the text from (tr_x, tr_y).
+        If Not m_Image Is Nothing Then
+            g.DrawImage(m_Image, tl_x, tl_y)
+        End If
+        g.DrawString(Text, Font, New SolidBrush(ForeColor), New Rectangle(tr_x, tr_y, ClientRectangle.Width - tr_x, ClientRectangle.Height - tr_y * 2), sFormat)
 
         If m_IsPushed = True Then
             Dim rec As Rectangle = Me.ClientRectangle
@@ -372,6 +381,7 @@ Public Class vwImageButton : Inherits Control
         End If
 
         e.Graphics.DrawImage(m_BmpOffscreen, 0, 0)
+        g.Dispose()
 
         MyBase.OnPaint(e)
 
@@ -476,14 +486,14 @@ Public Class vwListView : Inherits OwnerDrawnList
                     ' If item is selected, draw background color
                     If i = SelectedIndex Then
                         ' The highlight stops at the scroll bar when it is visible.
-                        g.FillRectangle(New SolidBrush(SystemColors.Highlight), 0, Y, ClientSize.Width - If(VScrollBar.Visible, VScrollBar.Width, 0), ItemHeight)
+                        g.FillRectangle(SystemBrushes.Highlight, 0, Y, ClientSize.Width - If(VScrollBar.Visible, VScrollBar.Width, 0), ItemHeight)
                         clr = CalcTextColor(SystemColors.Highlight)
                     Else
                         clr = Me.ForeColor
                     End If
 
                     ' Draw lower border
-                    g.DrawLine(New Pen(Color.DarkGray), 1, Y + Me.ItemHeight, ClientSize.Width - If(VScrollBar.Visible, VScrollBar.Width, 2), Y + Me.ItemHeight)
+                    g.DrawLine(Pens.DarkGray, 1, Y + Me.ItemHeight, ClientSize.Width - If(VScrollBar.Visible, VScrollBar.Width, 2), Y + Me.ItemHeight)
 
                     'Get the Item
                     Dim NewsFaxItem = DirectCast(Items(i), vwListViewItem)
@@ -523,12 +533,14 @@ Public Class vwListView : Inherits OwnerDrawnList
                     g.DrawImage(TopicIcon, imageDest, 0, 0, TopicIcon.Width, TopicIcon.Height, GraphicsUnit.Pixel, CAttr)
 
                     'Draws the title
-                    g.DrawString(NewsFaxItem.Title, titleFont, New SolidBrush(clr), Column2Left, Y)
+                    Dim textBrush As New SolidBrush(clr)
+                    g.DrawString(NewsFaxItem.Title, titleFont, textBrush, Column2Left, Y)
 
                     'Draws the description
-                    g.DrawString(NewsFaxItem.Description, descrFont, New SolidBrush(clr), Column2Left, Y + (ItemHeight / 2))
+                    g.DrawString(NewsFaxItem.Description, descrFont, textBrush, Column2Left, Y + (ItemHeight / 2))
 
                     'Cleanup
+                    textBrush.Dispose()
                     titleFont.Dispose()
                     descrFont.Dispose()
                     TopicIcon.Dispose()

@@ -93,6 +93,9 @@ Public Class frmAccountWizzard
 
     Private Sub TestBlogAccount()
         Dim ex As Exception = Nothing
+        ' A result or name left by an earlier test must not pass this one.
+        BlogData = Nothing
+        txtBlogname.Text = ""
         Using oCursor As New Utility.WaitCursor
             Try
                 Dim oProvider As BlogServices.IBlogProvider = Nothing
@@ -121,8 +124,9 @@ Public Class frmAccountWizzard
             CurrentView = CurrentViewEnum.Ready
         Else
             CurrentView = CurrentViewEnum.Account
-            ' A thrown call always clears the name, so it always reaches the prompt. OK continues
-            ' without a connection, Retry tests again, and any other answer stays on Account.
+            ' Each test starts with the name cleared, so every failed test reaches the prompt. OK
+            ' continues without a connection, Retry tests again, and any other answer stays on
+            ' Account.
             If txtBlogname.Text = "" Then
                 Select Case HandleConnectionError(ex, "Unable to connect to your blog.  Click ""OK"" to continue.")
                     Case Windows.Forms.DialogResult.OK

@@ -38,10 +38,9 @@ Public Class frmBlog
             For Each dr As DataRow In ds.Tables(0).Rows
                 ' A null IsDraft would make CBool throw.
                 If CBool(dr.Item("IsDraft")) Then
-                    ' Each row gets the current time, not a stored date.
-                    vwBlogPost.AddListViewItem(dr.Item("UniqueId").ToString, dr.Item("Title").ToString, dr.Item("Description").ToString, Now, VivoWriter.Controls.vwListViewItemIcon.Post_Draft, False)
+                    vwBlogPost.AddListViewItem(dr.Item("UniqueId").ToString, dr.Item("Title").ToString, dr.Item("Description").ToString, dr.Item("DateCreated").ToString, VivoWriter.Controls.vwListViewItemIcon.Post_Draft, False)
                 Else
-                    vwBlogPost.AddListViewItem(dr.Item("UniqueId").ToString, dr.Item("Title").ToString, dr.Item("Description").ToString, Now, VivoWriter.Controls.vwListViewItemIcon.Post, False)
+                    vwBlogPost.AddListViewItem(dr.Item("UniqueId").ToString, dr.Item("Title").ToString, dr.Item("Description").ToString, dr.Item("DateCreated").ToString, VivoWriter.Controls.vwListViewItemIcon.Post, False)
                 End If
 
             Next
@@ -113,6 +112,7 @@ Public Class frmBlog
         Dim y2 As Integer = Me.panelTop.ClientSize.Height - 1
 
         pigGraph.DrawLine(myPen, x1, y1, x2, y2)
+        myPen.Dispose()
     End Sub
 
    

@@ -61,7 +61,7 @@ Public Class frmConnectionError
         ' One pixel larger on every side than panelMain, e.g. (10,21,220,279) becomes
         ' (9,20,222,281), leaving a 1-pixel frame round the panel.
         Dim frameToDraw As New Rectangle(panelMain.Bounds.X - 1, panelMain.Bounds.Y - 1, panelMain.Bounds.Width + 2, panelMain.Bounds.Height + 2)
-        e.Graphics.FillRectangle(New SolidBrush(SystemColors.WindowFrame), frameToDraw)
+        e.Graphics.FillRectangle(SystemBrushes.WindowFrame, frameToDraw)
 
         g.Dispose()
         bmp.Dispose()

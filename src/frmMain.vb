@@ -149,6 +149,7 @@ Public Class frmMain
                 ShowBlog(t.BlogId)
             End If
         End If
+        t.Dispose()
 
     End Sub
 

@@ -30,7 +30,7 @@ Public Class frmPost
         postData.Struct.categories = New String() {}
         postData.Struct.permalink = ""
         postData.Struct.link = ""
-        postData.Struct.mt_keywords = txtTitle.Text.Trim
+        postData.Struct.mt_keywords = ""
         postData.Struct.wp_slug = ""
         postData.Struct.wp_password = ""
         postData.Struct.wp_page_parent_id = ""
@@ -65,6 +65,10 @@ Public Class frmPost
             End If
             txtTitle.Text = postData.Struct.title
             txtContent.Text = postData.Struct.description
+            lblDate.Text = Format(If(postData.Struct.pubDate = Null.NullDate, postData.Struct.dateCreated, postData.Struct.pubDate), "MMM dd, yyyy hh:mm tt")
+            lblCategories.Text = postData.CategoriesText
+            lblCategories.Tag = String.Join(",", If(postData.Struct.categories, New String() {}))
+            panelCategories.Visible = Not (lblCategories.Text = "")
         End If
 
     End Sub
@@ -87,6 +91,7 @@ Public Class frmPost
 
     Private Function SavePost(Optional ByVal publishPost As Boolean = True) As Boolean
         postData.Struct.title = txtTitle.Text.Trim
+        If postData.Struct.title = "Enter a post title..." Then postData.Struct.title = ""
         postData.Struct.description = txtContent.Text.Trim
         ' Tag holds a DateTime only after the options dialog was applied. Until then pubDate is
         ' left as it was.
@@ -138,7 +143,7 @@ Public Class frmPost
         Else
             Select Case [Global].HandleConnectionError(error_, "Error saving data to server, Post will be save as draft locally.")
                 Case Windows.Forms.DialogResult.Retry
-                    SavePost(True)
+                    success = SavePost(publishPost)
                 Case Windows.Forms.DialogResult.OK, Windows.Forms.DialogResult.Ignore
                     If UniqueId > 0 Then
                         postData.Update()
@@ -155,7 +160,7 @@ Public Class frmPost
     End Function
 
     Private Sub txtTitle_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtTitle.GotFocus
-        ' This placeholder must match the designer text and the LostFocus handler.
+        ' This placeholder must match the designer text, the LostFocus handler and SavePost.
         If txtTitle.Text = "Enter a post title..." Then
             txtTitle.Text = ""
         End If
@@ -200,6 +205,7 @@ Public Class frmPost
             postData.Struct.categories = selectedCategoriesId.Split(",")
             postData.CategoriesText = selectedCategories
         End If
+        dialog.Dispose()
 
     End Sub
 End Class

@@ -132,13 +132,13 @@ Public Class vwListview1
         ' bounds, so the highlight fills the full row.
         Dim rect As New Rectangle(e.Bounds.X, e.Bounds.Y, lviewControl.Width, ItemHeight)
         If e.Item.Selected Then
-            g.FillRectangle(New SolidBrush(SystemColors.Highlight), rect)
+            g.FillRectangle(SystemBrushes.Highlight, rect)
         Else
-            g.FillRectangle(New SolidBrush(SystemColors.Window), rect)
+            g.FillRectangle(SystemBrushes.Window, rect)
         End If
 
         ' Tag must hold a value convertible to Integer that names a vwListViewItemIcon.
-        Dim bitmap As Bitmap = New Bitmap(GetItemImage(CInt(e.Item.Tag)))
+        Dim bitmap As Bitmap = GetItemImage(CInt(e.Item.Tag))
 
         Dim destRectangle As Rectangle = New Rectangle(Me.Column1Left, rect.Y + 5, bitmap.Width, bitmap.Height)
 
@@ -165,6 +165,8 @@ Public Class vwListview1
         e.Graphics.DrawLine(pen, 0, y, rect.Width, y)
 
         bitmap.Dispose()
+        pen.Dispose()
+        attr.Dispose()
         g = Nothing
 
     End Sub
@@ -236,8 +238,10 @@ Public Class vwListview1
 
         If res <> "" Then
             ' Manifest names are the root namespace plus the file name. Renaming the file or the
-            ' namespace breaks this lookup.
-            bitmap = New Bitmap(System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream(res))
+            ' namespace breaks this lookup. The caller gets a copy, so the stream is closed here.
+            Using stream As IO.Stream = System.Reflection.Assembly.GetExecutingAssembly().GetManifestResourceStream(res), image As New Bitmap(stream)
+                bitmap = New Bitmap(image)
+            End Using
         End If
 
         Return bitmap

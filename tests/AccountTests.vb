@@ -34,6 +34,32 @@ Public Class AccountTests
     End Sub
 
     <Fact>
+    Public Sub EachConnectionTestAfterGoingBackIsJudgedAfresh()
+        Dim seen = Answering(DialogResult.OK, DialogResult.Cancel)
+        Dim wizard = Shown(Of frmAccountWizzard)()
+        wizard.cboAccountType.SelectedValue = CStr(CInt(BlogServices.BlogType.Metaweblog))
+        wizard.menuItemContinue.PerformClick()
+        wizard.txtUrl.Text = Server.Url
+        wizard.txtPassword.Text = "secret"
+        wizard.menuItemContinue.PerformClick()
+        Assert.Equal("Test Blog", wizard.txtBlogname.Text)
+
+        wizard.menuItemBack.PerformClick()
+        wizard.txtPassword.Text = "wrong"
+        wizard.menuItemContinue.PerformClick()
+        Assert.Single(seen)
+        Assert.Equal("jdoe", wizard.txtBlogname.Text)
+
+        wizard.menuItemBack.PerformClick()
+        wizard.menuItemBack.PerformClick()
+        wizard.cboAccountType.SelectedValue = CStr(CInt(BlogServices.BlogType.Blogger))
+        wizard.menuItemContinue.PerformClick()
+        wizard.menuItemContinue.PerformClick()
+        Assert.Equal(2, seen.Count)
+        Assert.True(wizard.panelAccount.Visible)
+    End Sub
+
+    <Fact>
     Public Sub WrongPasswordReachesTheCallerWithTheServersText()
         Dim provider As New BlogServices.MetaweblogProvider(Server.Url, "jdoe", "wrong")
         Dim ex = Assert.ThrowsAny(Of Exception)(Function() provider.getBlog())

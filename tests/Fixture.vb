@@ -13,6 +13,7 @@ Public MustInherit Class Fixture
 
     Protected ReadOnly Server As BlogServer.MetaweblogServer
     Private ReadOnly forms As New List(Of Form)
+    Private ReadOnly timers As New List(Of Timer)
 
     Protected Sub New()
         File.Delete(Path.Combine(Path.GetDirectoryName(GetType(frmMain).Assembly.Location), "Data.sdf"))
@@ -42,11 +43,42 @@ Public MustInherit Class Fixture
         Return form
     End Function
 
+    ''' <summary>
+    ''' Answers each connection-error dialog in turn from a timer in its modal loop, and closes one
+    ''' still open after its answer or past the last, so a fault fails the test instead of blocking
+    ''' it. Returns the messages of the dialogs seen.
+    ''' </summary>
+    Protected Function Answering(ByVal ParamArray answers As DialogResult()) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim last As frmConnectionError = Nothing
+        Dim timer As New Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   Dim dialog = Application.OpenForms.OfType(Of frmConnectionError)().FirstOrDefault()
+                                   If dialog Is Nothing Then Return
+                                   If dialog Is last Then dialog.Close() : Return
+                                   last = dialog
+                                   seen.Add(dialog.lblErrorMessage.Text)
+                                   If seen.Count > answers.Length Then dialog.Close() : Return
+                                   Select Case answers(seen.Count - 1)
+                                       Case DialogResult.OK : Raise(dialog.cmdOK, "OnClick", EventArgs.Empty)
+                                       Case DialogResult.Retry : Raise(dialog.cmdRetry, "OnClick", EventArgs.Empty)
+                                       Case DialogResult.Ignore : Raise(dialog.lnkWorkOffline, "OnClick", EventArgs.Empty)
+                                       Case Else : Raise(dialog.cmdCancel, "OnClick", EventArgs.Empty)
+                                   End Select
+                               End Sub
+        timers.Add(timer)
+        timer.Start()
+        Return seen
+    End Function
+
     Protected Shared Sub Raise(ByVal control As Control, ByVal method As String, ByVal ParamArray args As Object())
         GetType(Control).GetMethod(method, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(control, args)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        For Each timer In timers
+            timer.Dispose()
+        Next
         For Each form In forms
             form.Dispose()
         Next

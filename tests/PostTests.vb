@@ -3,12 +3,13 @@ Imports VivoWriter.Components
 Public Class PostTests
     Inherits Fixture
 
-    Private Function StoreLocal(ByVal blogId As Integer, ByVal title As String, ByVal isDraft As Boolean, Optional ByVal postId As String = "") As Integer
-        Dim post As New Post(0, title, title & " text", Now, New String() {})
-        post.Struct.postid = postId
+    Private Shared ReadOnly Created As New Date(2026, 3, 5, 14, 30, 0)
+
+    Private Function StoreLocal(ByVal blogId As Integer, ByVal title As String, ByVal isDraft As Boolean, Optional ByVal postId As String = "", Optional ByVal category As String = "") As Integer
+        Dim post As New Post(0, postId, title, title & " text", Created, category.Split({","c}, StringSplitOptions.RemoveEmptyEntries), 0, 0)
         post.BlogId = blogId
         post.IsDraft = isDraft
-        post.CategoriesText = ""
+        post.CategoriesText = category
         Return post.Insert()
     End Function
 
@@ -95,32 +96,50 @@ Public Class PostTests
     <Fact>
     Public Sub WorkOfflineOnASaveErrorKeepsADraft()
         OpenAccount("wrong")
-        ' The error dialog is modal: a timer in its message loop answers Work Offline, and closes a
-        ' dialog that is still open after that, so the test fails instead of blocking.
-        Dim answered As Boolean = False
-        Dim answer As New Timer With {.Interval = 50}
-        AddHandler answer.Tick, Sub()
-                                    Dim dialog = Application.OpenForms.OfType(Of frmConnectionError)().FirstOrDefault()
-                                    If dialog Is Nothing Then Return
-                                    If answered Then dialog.Close() Else Raise(dialog.lnkWorkOffline, "OnClick", EventArgs.Empty)
-                                    answered = True
-                                End Sub
-        answer.Start()
+        Answering(DialogResult.Ignore)
         Dim post = Stored(Publish(0, "Offline", "Kept words").UniqueId)
-        answer.Dispose()
         Assert.True(CBool(post.IsDraft))
         Assert.Equal("Kept words", post.Struct.description)
     End Sub
 
     <Fact>
-    Public Sub ADraftPublishedLaterBecomesAPublishedPost()
+    Public Sub RetryThatFailsAgainThenCancelKeepsTheEditorOpen()
+        OpenAccount("wrong")
+        Dim seen = Answering(DialogResult.Retry, DialogResult.Cancel)
+        Dim editor = Shown(Of frmPost)()
+        editor.txtContent.Text = "Unsent words"
+        editor.menuItemPublish.PerformClick()
+        Assert.Equal(2, seen.Count)
+        Assert.NotEqual(DialogResult.OK, editor.DialogResult)
+        Assert.Equal(0, editor.UniqueId)
+    End Sub
+
+    <Fact>
+    Public Sub UpdateWithValuesRewritesThePostsOwnRow()
         Dim blogId = OpenAccount()
         Dim uniqueId = StoreLocal(blogId, "Draft", True)
+        Dim other = StoreLocal(blogId, "Other", True)
+        Assert.Equal(1, New Post().Update(uniqueId, blogId, "Changed", "New words", Created, Created, "News", "News", False, "9", Nothing))
+        Dim post = Stored(uniqueId)
+        Assert.Equal("Changed", post.Struct.title)
+        Assert.Equal("News", post.CategoriesText)
+        Assert.Equal("9", post.Struct.postid)
+        Assert.Equal("Other", Stored(other).Struct.title)
+        Assert.False(New Post().LoadByUniqueId(other + 1))
+    End Sub
+
+    <Fact>
+    Public Sub ADraftPublishedLaterBecomesAPublishedPost()
+        Dim blogId = OpenAccount()
+        Dim uniqueId = StoreLocal(blogId, "Draft", True, "", "News (ID:12)")
         Dim editor As New frmPost
         editor.UniqueId = uniqueId
         Shown(editor)
         Assert.Empty(Server.Stored)
         Assert.Equal("Draft", editor.txtTitle.Text)
+        Assert.Equal(Format(Created, "MMM dd, yyyy hh:mm tt"), editor.lblDate.Text)
+        Assert.Equal("News (ID:12)", editor.lblCategories.Text)
+        Assert.Equal("News (ID:12)", editor.lblCategories.Tag)
         editor.menuItemPublish.PerformClick()
         Assert.Equal("Draft text", Server.Stored("1")("description"))
         Dim post = Stored(uniqueId)
@@ -153,6 +172,13 @@ Public Class PostTests
         blog.menuItemFilter.PerformClick()
         Assert.True(blog.panelTop.Visible)
         Assert.True(blog.menuItemFilter.Checked)
+        Dim red As New Bitmap(16, 16)
+        Graphics.FromImage(red).Clear(Color.Red)
+        blog.VwImageButton1.Image = red
+        Using shot As New Bitmap(blog.VwImageButton1.Width, blog.VwImageButton1.Height), g = Graphics.FromImage(shot)
+            Raise(blog.VwImageButton1, "OnPaint", New PaintEventArgs(g, blog.VwImageButton1.ClientRectangle))
+            Assert.Contains(Color.Red.ToArgb(), Enumerable.Range(0, shot.Width).Select(Function(x) shot.GetPixel(x, 8).ToArgb()))
+        End Using
 
         Dim status = blog.contextMenuHeader.MenuItems(blog.contextMenuHeader.MenuItems.Count - 1)
         Assert.Equal("Work &OffLine", status.Text)

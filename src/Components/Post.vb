@@ -38,6 +38,7 @@ Public Class Post
         UniqueId = _uniqueId
 
         Struct = New PostInfo
+        Struct.postid = _postid
         Struct.title = _title
         Struct.description = _description
         Struct.dateCreated = _datecreated
@@ -179,9 +180,9 @@ Public Class Post
 
         Dim cmd As New SqlCeCommand
         If PubDate = Null.NullDate Then
-            cmd.CommandText = "Insert Into Post (BlogId, Title, Description, DateCreated, DateEdited, Categories, CategoriesValue, IsDraft, PostId) VALUES (" & BlogId & ",@Title,@Description,@DateCreated,@DateEdited,@Categories,@CategoriesValue,@IsDraft,@PostId)"
+            cmd.CommandText = "Update Post Set BlogId = @BlogId, Title = @Title, Description = @Description, DateCreated = @DateCreated, DateEdited = @DateEdited, Categories = @Categories, CategoriesText = @CategoriesValue, IsDraft = @IsDraft, PostId = @PostId Where UniqueId = @UniqueId"
         Else
-            cmd.CommandText = "Insert Into Post (BlogId, Title, Description, DateCreated, DateEdited, Categories, CategoriesValue, IsDraft, PostId, PubDate) VALUES (" & BlogId & ",@Title,@Description,@DateCreated,@DateEdited,@Categories,@CategoriesValue,@IsDraft,@PostId,@PubDate)"
+            cmd.CommandText = "Update Post Set BlogId = @BlogId, Title = @Title, Description = @Description, DateCreated = @DateCreated, DateEdited = @DateEdited, Categories = @Categories, CategoriesText = @CategoriesValue, IsDraft = @IsDraft, PostId = @PostId, PubDate = @PubDate Where UniqueId = @UniqueId"
             cmd.Parameters.AddWithValue("@PubDate", PubDate.ToString)
         End If
         cmd.Parameters.AddWithValue("@Title", If(Title, ""))
@@ -193,6 +194,8 @@ Public Class Post
         ' Stores the Boolean as 1 or 0.
         cmd.Parameters.AddWithValue("@IsDraft", IIf(IsDraft, 1, 0))
         cmd.Parameters.AddWithValue("@PostId", If(PostId, ""))
+        cmd.Parameters.AddWithValue("@BlogId", BlogId)
+        cmd.Parameters.AddWithValue("@UniqueId", UniqueId)
 
         RowsAffected = ExecuteNoneQuery(cmd)
 

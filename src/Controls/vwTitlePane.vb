@@ -35,11 +35,14 @@ Public Class vwTitlePane
             sf.LineAlignment = StringAlignment.Center
             sf.FormatFlags = StringFormatFlags.NoClip
 
-        g.DrawString(Me.Text, Me.Font, New SolidBrush(Me.ForeColor), New Rectangle(rect.X + Me.LeftPadding, rect.Y, rect.Width - Me.LeftPadding, rect.Height), sf)
+        Dim brush As New SolidBrush(Me.ForeColor)
+        g.DrawString(Me.Text, Me.Font, brush, New Rectangle(rect.X + Me.LeftPadding, rect.Y, rect.Width - Me.LeftPadding, rect.Height), sf)
+        brush.Dispose()
+        sf.Dispose()
 
         If ShowDivider Then
             ' The divider goes on the last pixel row so it stays inside the client area.
-            g.DrawLine(New Pen(Color.Black), 0, Me.ClientSize.Height - 1, Me.ClientSize.Width, Me.ClientSize.Height - 1)
+            g.DrawLine(Pens.Black, 0, Me.ClientSize.Height - 1, Me.ClientSize.Width, Me.ClientSize.Height - 1)
         End If
 
     End Sub
