@@ -101,7 +101,7 @@ Public Class frmBlog
     End Sub
 
     Private Sub panelTop_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles panelTop.Paint
-        Dim pigGraph As Graphics = e.Graphics
+        Dim g As Graphics = e.Graphics
 
         Dim myPen As New Pen(Color.Black)
         Dim x1 As Integer = 0
@@ -111,7 +111,7 @@ Public Class frmBlog
         Dim x2 As Integer = Me.panelTop.ClientSize.Width
         Dim y2 As Integer = Me.panelTop.ClientSize.Height - 1
 
-        pigGraph.DrawLine(myPen, x1, y1, x2, y2)
+        g.DrawLine(myPen, x1, y1, x2, y2)
         myPen.Dispose()
     End Sub
 

@@ -87,7 +87,7 @@ Public Class frmMain
         Dim dt As DataTable
 
         Dim da As SqlCeDataAdapter
-        Dim db As SqlCeCommand
+        Dim cmd As SqlCeCommand
 
         'setup database connection
         da = New SqlCeDataAdapter
@@ -96,11 +96,11 @@ Public Class frmMain
 
         sql = "SELECT * FROM Blog"
 
-        db = New SqlCeCommand(sql)
-        db.CommandType = CommandType.Text
+        cmd = New SqlCeCommand(sql)
+        cmd.CommandType = CommandType.Text
 
-        SetConnection(db)
-        da.SelectCommand = db
+        SetConnection(cmd)
+        da.SelectCommand = cmd
 
         Dim ds As DataSet = New DataSet()
 

@@ -22,7 +22,7 @@ Public Class frmSettings
         End Set
     End Property
 
-    Private Sub frmBlog_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSettings_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Replaces the designer caption each time the form loads.
         Me.Text = "Vivo Writer"
         ' ErrorMessage is read only at load, so set it before showing the form.

@@ -496,14 +496,14 @@ Public Class vwListView : Inherits OwnerDrawnList
                     g.DrawLine(Pens.DarkGray, 1, Y + Me.ItemHeight, ClientSize.Width - If(VScrollBar.Visible, VScrollBar.Width, 2), Y + Me.ItemHeight)
 
                     'Get the Item
-                    Dim NewsFaxItem = DirectCast(Items(i), vwListViewItem)
+                    Dim listItem = DirectCast(Items(i), vwListViewItem)
 
                     'Determines Title Font and Icon
                     Dim titleFont As Font
                     Dim imageName As String
                     ' Blog and Blog_Add get a bold title and their own icon. Any other icon value
                     ' gets a regular title and the read icon.
-                    Select Case NewsFaxItem.Icon
+                    Select Case listItem.Icon
                         Case vwListViewItemIcon.Blog
                             titleFont = New Font(Font.Name, Font.Size, FontStyle.Bold)
                             imageName = "VivoWriter.blog.png"
@@ -534,10 +534,10 @@ Public Class vwListView : Inherits OwnerDrawnList
 
                     'Draws the title
                     Dim textBrush As New SolidBrush(clr)
-                    g.DrawString(NewsFaxItem.Title, titleFont, textBrush, Column2Left, Y)
+                    g.DrawString(listItem.Title, titleFont, textBrush, Column2Left, Y)
 
                     'Draws the description
-                    g.DrawString(NewsFaxItem.Description, descrFont, textBrush, Column2Left, Y + (ItemHeight / 2))
+                    g.DrawString(listItem.Description, descrFont, textBrush, Column2Left, Y + (ItemHeight / 2))
 
                     'Cleanup
                     textBrush.Dispose()
