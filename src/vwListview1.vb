@@ -252,13 +252,12 @@ Public Class vwListview1
 
         Dim font As Font
 
-        ' Icon values 1, 2 and 4 draw the title bold, and all others draw it regular.
         Select Case CInt(item.Tag)
 
-            Case 1, 2
+            Case VivoWriter.Controls.vwListViewItemIcon.Blog, VivoWriter.Controls.vwListViewItemIcon.Blog_Add
                 font = fontBold
 
-            Case 4
+            Case VivoWriter.Controls.vwListViewItemIcon.Post_Draft
                 font = fontBold
             Case Else
                 font = fontRegular
