@@ -87,14 +87,6 @@ Public Class MetaweblogProvider
     ''' Returns the post id string sent back by the server.
     ''' </summary>
     Public Function newPost(ByVal blogId As String, ByVal post As Components.Post, ByVal publish As Boolean) As String Implements IBlogProvider.newPost
-        'Populate the postinfo Object
-        Dim objInfoStruct As New VivoWriter.Components.Structs.PostInfo
-        objInfoStruct.postid = 0
-        objInfoStruct.title = post.Struct.title
-        objInfoStruct.description = post.Struct.description
-        objInfoStruct.dateCreated = post.Struct.dateCreated
-        objInfoStruct.categories = post.Struct.categories
-
         'Submit the new post
         Return objMeta.newPost(blogId, Username, Password, post.Struct, publish)
     End Function

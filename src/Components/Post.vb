@@ -126,8 +126,6 @@ Public Class Post
     End Function
 
     Public Function Insert(ByVal BlogId As Integer, ByVal Title As String, ByVal Description As String, ByVal DateCreated As String, ByVal DateEdited As String, ByVal Categories As String, ByVal CategoriesText As String, ByVal IsDraft As String, ByVal PostId As String, ByVal PubDate As Date) As Integer
-        Dim RowsAffected As Integer = 0
-
         Dim cmd As New SqlCeCommand
         ' With the sentinel date, PubDate is left out of the column list entirely.
         If PubDate = Null.NullDate Then
@@ -147,9 +145,7 @@ Public Class Post
         cmd.Parameters.AddWithValue("@PostId", If(PostId, ""))
 
         ' Returns the new row's UniqueId.
-        RowsAffected = ExecuteNoneQuery(cmd)
-
-        Return RowsAffected
+        Return ExecuteNoneQuery(cmd)
     End Function
 
     ''' <summary>

@@ -63,8 +63,6 @@ Namespace Components
         ''' passed as given. The result is whatever ExecuteNoneQuery returns.
         ''' </summary>
         Public Function Insert(ByVal _blogid As String, ByVal _name As String, ByVal _url As String, ByVal _username As String, ByVal _password As String, ByVal _type As String, ByVal _savepassword As String) As Integer
-            Dim nNumber As Integer = 0
-
             Dim sqlCmd As New SqlCeCommand
             sqlCmd.CommandText = "Insert Into Blog (BlogId, Name, Url, Username, Password, Type, SavePassword) " & _
                 "VALUES (@BlogId, @Name, @Url, @Username, @Password, @Type, @SavePassword)"
@@ -75,9 +73,7 @@ Namespace Components
             sqlCmd.Parameters.AddWithValue("@Password", If(_password, ""))
             sqlCmd.Parameters.AddWithValue("@Type", _type)
             sqlCmd.Parameters.AddWithValue("@SavePassword", _savepassword)
-            nNumber = ExecuteNoneQuery(sqlCmd)
-
-            Return nNumber
+            Return ExecuteNoneQuery(sqlCmd)
 
         End Function
 
