@@ -103,7 +103,6 @@ Public Class frmBlog
     Private Sub panelTop_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles panelTop.Paint
         Dim g As Graphics = e.Graphics
 
-        Dim myPen As New Pen(Color.Black)
         Dim x1 As Integer = 0
         ' Height - 1 puts the line on the last visible pixel row; at Height it would be clipped.
         Dim y1 As Integer = Me.panelTop.ClientSize.Height - 1
@@ -111,8 +110,7 @@ Public Class frmBlog
         Dim x2 As Integer = Me.panelTop.ClientSize.Width
         Dim y2 As Integer = Me.panelTop.ClientSize.Height - 1
 
-        g.DrawLine(myPen, x1, y1, x2, y2)
-        myPen.Dispose()
+        g.DrawLine(Pens.Black, x1, y1, x2, y2)
     End Sub
 
    
